@@ -8,9 +8,9 @@ Module LanguageModule
             ' The LCID becomes hex text, so US English 1033 (&H409) gives "409". A locale whose
             ' hex has letters, such as &HC04, gives "C04".
             LocalLanguage = Hex(GetSystemDefaultLCID()) ' 获取系统LOCADID
-            ' The string is compared with the numeric Case values as a number, so "409" matches
-            ' Case 409 even though the digits are hex. A string such as "C04" cannot become a
-            ' number, so the comparison throws and the Catch returns "".
+            ' The Case values are compared with the string as text, so "409" matches Case 409
+            ' even though the digits are hex, and a string such as "C04" matches none and takes
+            ' Case Else.
             Select Case LocalLanguage ' 根据国别不同设定文字
                 Case 409 ' 美加
                     ' Keys are the Simplified Chinese texts and must match exactly. Each branch
