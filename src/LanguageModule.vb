@@ -21,8 +21,10 @@ Module LanguageModule
                             GetText = ("Connecting...")
                         Case "已连接到媒体，正在获取数据..."
                             GetText = ("Successfully connected to partner.")
-                        Case "正在播放:"
+                        Case "正在播放:", "正在播放..."
                             GetText = ("Now Playing ")
+                        Case "播放暂停..."
+                            GetText = ("Paused...")
                         Case "播放失败"
                             GetText = ("Oops...an error occurred. Please try again in a few seconds.")
                         Case "播放失败,请重试..."
@@ -167,8 +169,7 @@ Module LanguageModule
                         Case "访问bobo88.tv网站即可无广告观看节目"
                             GetText = ("访问bobo88.tv网站即可无广告观看节目")
                     End Select
-                ' Every locale not matched above gets the Simplified Chinese texts. This list has
-                ' no "播放失败,请重试..." or "无法连接到媒体,请重试...", so those keys return Nothing here.
+                ' Every locale not matched above gets the Simplified Chinese texts.
                 Case Else
                     Select Case TextID
                         Case "正在连接..."
@@ -179,6 +180,10 @@ Module LanguageModule
                             GetText = ("正在播放...")
                         Case "播放失败"
                             GetText = ("播放失败")
+                        Case "播放失败,请重试..."
+                            GetText = ("播放失败,请重试...")
+                        Case "无法连接到媒体,请重试..."
+                            GetText = ("无法连接到媒体,请重试...")
                         Case "正在加载列表..."
                             GetText = ("正在加载列表...")
                         Case "列表加载失败[单击重试]"

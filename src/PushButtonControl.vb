@@ -38,6 +38,7 @@ Public Class PushButtonControl
         End Get
         Set(ByVal value As Color)
             p1 = value
+            Me.PictureBox1.BackColor = p1
         End Set
     End Property
 

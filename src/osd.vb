@@ -113,10 +113,11 @@ Public Class OSD
             StrCode += "<marquee class='t' scrollAmount=" & SetscrollAmount & " onMouseOver='this.stop()' onMouseOut='this.start()'>"
             ' Entries are separated by "|" and each is "url\caption". For example
             ' "a.htm\News|b.htm\Weather" gives two links. Empty entries from doubled or trailing
-            ' bars are skipped.
+            ' bars are skipped, and an entry without "\" is a caption with an empty url.
             b = Split(SetOSDText, "|")
             For i = 0 To b.Length - 1
                 If b(i) <> "" Then
+                    If InStr(b(i), "\") = 0 Then b(i) = "\" & b(i)
                     str = Split(b(i), "\")
                     StrCode += "<a href='" & str(0) & "' target='_blank'>" & str(1) & "</a>&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"
                 End If

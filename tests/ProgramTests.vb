@@ -39,16 +39,19 @@ Public Class ProgramTests
             Assert.Contains("scrollAmount=5 ", Page)
             Dim Gap As String = "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"
             Assert.Contains("<a href='a.htm' target='_blank'>News</a>" & Gap & "<a href='b.htm' target='_blank'>Weather</a>" & Gap & "</marquee>", Page)
+
+            Ticker.OSDBackText = "Caption only"
+            Assert.Contains("<a href='' target='_blank'>Caption only</a>", File.ReadAllText(Ticker.OSDCodePath))
         End Using
     End Sub
 
     <Fact>
-    Public Sub TickerEntryWithoutCaptionIsLoggedNotThrown()
+    Public Sub TickerWriteFailureIsLoggedNotThrown()
         Dim LogPath As String = MainModule.ParsePath(GetType(OSD).Assembly.Location) & "TrackLog.txt"
         File.Delete(LogPath)
         Using Ticker As New OSD
-            Ticker.OSDName = "TickerTest"
-            Ticker.OSDBackText = "nocaption"
+            Ticker.OSDName = "NoSuchFolder\TickerTest"
+            Ticker.OSDBackText = "a.htm\News"
         End Using
         Assert.Contains("GenerateOSDCode", File.ReadAllText(LogPath))
     End Sub

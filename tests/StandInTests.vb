@@ -20,7 +20,7 @@ Public Class StandInTests
         Assert.Null(TextUnder("ja_JP.UTF-8", "正在连接..."))
         Assert.Equal("正在连接...", TextUnder("zh_HK.UTF-8", "正在连接..."))
         Assert.Equal("正在连接...", TextUnder("en_GB.UTF-8", "正在连接..."))
-        Assert.Null(TextUnder("en_GB.UTF-8", "无法连接到媒体,请重试..."))
+        Assert.Equal("无法连接到媒体,请重试...", TextUnder("en_GB.UTF-8", "无法连接到媒体,请重试..."))
         Assert.Null(TextUnder("en_US.UTF-8", "没有这个键"))
     End Sub
 
