@@ -77,7 +77,7 @@ Public Class OSD
             Dim StrCode As String
             Dim ProgramPath As String
             Dim i As Integer
-            Dim b(), str() As String
+            Dim Entries(), Parts() As String
 
             ' Without a name there is no file to write, so nothing is built and OSDCodePath keeps
             ' its previous value.
@@ -114,12 +114,12 @@ Public Class OSD
             ' Entries are separated by "|" and each is "url\caption". For example
             ' "a.htm\News|b.htm\Weather" gives two links. Empty entries from doubled or trailing
             ' bars are skipped, and an entry without "\" is a caption with an empty url.
-            b = Split(SetOSDText, "|")
-            For i = 0 To b.Length - 1
-                If b(i) <> "" Then
-                    If InStr(b(i), "\") = 0 Then b(i) = "\" & b(i)
-                    str = Split(b(i), "\")
-                    StrCode += "<a href='" & str(0) & "' target='_blank'>" & str(1) & "</a>&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"
+            Entries = Split(SetOSDText, "|")
+            For i = 0 To Entries.Length - 1
+                If Entries(i) <> "" Then
+                    If InStr(Entries(i), "\") = 0 Then Entries(i) = "\" & Entries(i)
+                    Parts = Split(Entries(i), "\")
+                    StrCode += "<a href='" & Parts(0) & "' target='_blank'>" & Parts(1) & "</a>&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"
                 End If
             Next
             StrCode += "</marquee>" & vbCrLf
