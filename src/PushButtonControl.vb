@@ -50,8 +50,8 @@ Public Class PushButtonControl
         Get
             Return p2
         End Get
-        Set(ByVal e As Color)
-            p2 = e
+        Set(ByVal value As Color)
+            p2 = value
         End Set
 
 
@@ -65,8 +65,8 @@ Public Class PushButtonControl
         Get
             Return p3
         End Get
-        Set(ByVal e As Color)
-            p3 = e
+        Set(ByVal value As Color)
+            p3 = value
         End Set
 
     End Property
